@@ -21,7 +21,7 @@ Module Program
     End Function
 
     <STAThread()> _
-    Private Sub Main()
+    Sub Main()
         If (PriorProcess() IsNot Nothing) Then
             'Detect if the program has opened, restore the open one
             'and activate it if it is minimized.
