@@ -86,6 +86,9 @@ Partial Public Class frmMain
                     ' Column 1 is the proxy address, column 2 the port and column 3 the country.
                     ' counter moves forward after each successful click, so the next click takes
                     ' the next row.
+                    ' setFirefoxJS writes the host and port from server and port.
+                    server = table.Rows(counter).Item(1).ToString
+                    port = table.Rows(counter).Item(2).ToString
                     SetIE(table.Rows(counter).Item(1).ToString, table.Rows(counter).Item(2).ToString, 1)
                     setFirefox(table.Rows(counter).Item(1).ToString, True)
                     setFirefoxJS(table.Rows(counter).Item(1).ToString)
@@ -136,6 +139,7 @@ Partial Public Class frmMain
         End If
         p.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         Try
+            p.Start()
         Catch
 
         End Try
@@ -358,6 +362,8 @@ Partial Public Class frmMain
         ' fields.
         SubKey.SetValue("ProxyEnable", 0)
         SubKey.SetValue("ProxyServer", "" & server & ":" & port & "")
+        ' With no server, Opera's file says DIRECT and prefs.js is left with no proxy lines.
+        server = Nothing
         setOpera(server, False)
         mozillaSet(server, port, False)
         If Not setFirefoxJS(server) Then

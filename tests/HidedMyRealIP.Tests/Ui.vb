@@ -125,6 +125,21 @@ Public MustInherit Class SandboxTest
         End Using
     End Function
 
+    ''' <summary>Opera's proxy file, where the program puts it.</summary>
+    Protected Shared ReadOnly Property OperaFile As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Opera\Opera\profile"
+        End Get
+    End Property
+
+    ''' <summary>Makes a Firefox profile and returns its prefs.js, named the way the program names it.</summary>
+    Protected Shared Function FirefoxPrefs(ByVal content As String) As String
+        Dim profiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Mozilla\Firefox\Profiles"
+        Dim prefs As String = Directory.CreateDirectory(Path.Combine(profiles, "test.default")).FullName + "\prefs.js"
+        File.WriteAllText(prefs, content)
+        Return prefs
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Environment.CurrentDirectory = before
         Directory.Delete(Folder, True)
