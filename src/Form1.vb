@@ -170,7 +170,7 @@ Public Class Form1
                             "user_pref(""network.proxy.socks_port"", " + CStr(port) + ");" + vbCrLf + _
                             "user_pref(""network.proxy.ssl"",  """ + server + """);" + vbCrLf + _
                             "user_pref(""network.proxy.ssl_port"", " + CStr(port) + ");" + vbCrLf + _
-                            "user_pref(""network.proxy.type.Manual"", 1);" + vbCrLf
+                            "user_pref(""network.proxy.type"", 1);" + vbCrLf
 
                 End If
                 ' The StreamWriter replaces the whole file with the filtered text.

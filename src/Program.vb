@@ -21,7 +21,7 @@ Module Program
     End Function
 
     <STAThread()> _
-    Sub Main()
+    Sub Main(ByVal args As String())
         If (PriorProcess() IsNot Nothing) Then
             'Detect if the program has opened, restore the open one
             'and activate it if it is minimized.
@@ -42,7 +42,12 @@ Module Program
             ' These settings must be applied before any form is created.
             Application.EnableVisualStyles()
             Application.SetCompatibleTextRenderingDefault(False)
-            Application.Run(New frmMain())
+            ' The first argument Form1 opens the tools form in place of the main window.
+            If args.Length > 0 AndAlso args(0) = "Form1" Then
+                Application.Run(New Form1())
+            Else
+                Application.Run(New frmMain())
+            End If
         End If
     End Sub
     

@@ -19,6 +19,16 @@ Public Class StartTests
         Assert.NotNull(icon)
     End Sub
 
+    <Fact>
+    Public Sub ProgramOpensTheToolsFormWhenAskedTo()
+        Dim title As String = Nothing
+        Ui.Run(Ui.StartProgram("Form1"), Sub(f)
+                                             Assert.IsType(Of Form1)(f)
+                                             title = f.Text
+                                         End Sub)
+        Assert.Equal("Hide My IP", title)
+    End Sub
+
     <Theory>
     <InlineData(Nothing, "0,{today}")>
     <InlineData("3,1/2/2020", "4,{today}")>

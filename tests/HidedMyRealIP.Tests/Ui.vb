@@ -89,7 +89,7 @@ Public Class Ui
 
     Public Shared Function StartProgram(ParamArray args As String()) As Action
         Dim main As MethodInfo = GetType(frmMain).Assembly.GetType("HidedMyRealIP.Program").GetMethod("Main")
-        Return Sub() main.Invoke(Nothing, If(main.GetParameters().Length = 0, Nothing, {args}))
+        Return Sub() main.Invoke(Nothing, {args})
     End Function
 End Class
 
