@@ -22,7 +22,10 @@ Module Program
 
     <STAThread()> _
     Sub Main(ByVal args As String())
-        If (PriorProcess() IsNot Nothing) Then
+        ' Only the first copy creates the named mutex, so of two copies started together one runs.
+        Dim firstCopy As Boolean
+        instanceMutex = New Mutex(True, "HidedMyRealIP", firstCopy)
+        If Not firstCopy Then
             'Detect if the program has opened, restore the open one
             'and activate it if it is minimized.
             Dim hWnd As IntPtr = GetCurrentInstanceWindowHandle()
@@ -58,10 +61,14 @@ Module Program
         For Each p As Process In processes
             ' Another process counts only if it runs from the same executable and already has a
             ' main window; a copy that is still starting may have none yet, so zero is returned.
-            If p.Id <> current.Id AndAlso p.MainModule.FileName = current.MainModule.FileName AndAlso p.MainWindowHandle <> IntPtr.Zero Then
-                hWnd = p.MainWindowHandle
-                Exit For
-            End If
+            ' A process that runs elevated or under another user can't be read and is passed over.
+            Try
+                If p.Id <> current.Id AndAlso p.MainModule.FileName = current.MainModule.FileName AndAlso p.MainWindowHandle <> IntPtr.Zero Then
+                    hWnd = p.MainWindowHandle
+                    Exit For
+                End If
+            Catch ex As System.ComponentModel.Win32Exception
+            End Try
         Next
         Return hWnd
     End Function
@@ -76,10 +83,13 @@ Module Program
             ' The current process always appears in this list, so it is skipped.
             If p.Id <> curr.Id Then
                 ' Only a process started from the same file counts as a copy, so another program
-                ' with the same process name is ignored.
-                If p.MainModule.FileName = curr.MainModule.FileName Then
-                    Return p
-                End If
+                ' with the same process name is ignored, as is one whose file can't be read.
+                Try
+                    If p.MainModule.FileName = curr.MainModule.FileName Then
+                        Return p
+                    End If
+                Catch ex As System.ComponentModel.Win32Exception
+                End Try
             End If
         Next
         Return Nothing

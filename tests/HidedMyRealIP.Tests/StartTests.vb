@@ -29,6 +29,17 @@ Public Class StartTests
         Assert.Equal("Hide My IP", title)
     End Sub
 
+    <Fact>
+    Public Sub ACopyAlreadyRunningKeepsTheNextOneFromStarting()
+        Dim shown As Form = Nothing
+        Using running As New System.Threading.Mutex(True, "HidedMyRealIP")
+            Ui.Run(Ui.StartProgram(), Sub(f) shown = f)
+            running.ReleaseMutex()
+        End Using
+        Assert.Equal({": Another instance of the app is already running."}, Ui.Boxes)
+        Assert.Null(shown)
+    End Sub
+
     <Theory>
     <InlineData(Nothing, "0,{today}")>
     <InlineData("3,1/2/2020", "4,{today}")>

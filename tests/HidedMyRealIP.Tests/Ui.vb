@@ -87,9 +87,13 @@ Public Class Ui
         control.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Runs Program.Main, then closes its instance mutex as the end of its process would.</summary>
     Public Shared Function StartProgram(ParamArray args As String()) As Action
-        Dim main As MethodInfo = GetType(frmMain).Assembly.GetType("HidedMyRealIP.Program").GetMethod("Main")
-        Return Sub() main.Invoke(Nothing, {args})
+        Dim program As Type = GetType(frmMain).Assembly.GetType("HidedMyRealIP.Program")
+        Return Sub()
+                   program.GetMethod("Main").Invoke(Nothing, {args})
+                   CType(program.GetField("instanceMutex", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), IDisposable).Dispose()
+               End Sub
     End Function
 End Class
 
