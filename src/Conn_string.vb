@@ -29,6 +29,7 @@ Public Class Conn_string
         If con.State = ConnectionState.Closed Then
             con.Open()
         End If
+        con.Close()
         ' From here on con is a new, closed connection built from cl; Fill opens and closes it
         ' itself.
         con = New MySqlConnection(cl)

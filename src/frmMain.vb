@@ -85,7 +85,8 @@ Partial Public Class frmMain
                 If table.Rows.Count > 0 Then
                     ' Column 1 is the proxy address, column 2 the port and column 3 the country.
                     ' counter moves forward after each successful click, so the next click takes
-                    ' the next row.
+                    ' the next row; after the last row it starts again at the first.
+                    counter = counter Mod table.Rows.Count
                     ' setFirefoxJS writes the host and port from server and port.
                     server = table.Rows(counter).Item(1).ToString
                     port = table.Rows(counter).Item(2).ToString
@@ -96,6 +97,12 @@ Partial Public Class frmMain
                     lblCountry.Text = table.Rows(counter).Item(3).ToString
                     counter += 1
                 Else
+                    ' Nothing is hidden: the search animation stops and the real address shows again.
+                    timer2.Stop()
+                    progressBar1.Visible = False
+                    lblsearching.Visible = False
+                    lblrealIp.Visible = True
+                    lblRealIptitle.Visible = True
                     MessageBox.Show("IPs not found in listing!", "empty")
                     Return
                 End If
@@ -127,6 +134,7 @@ Partial Public Class frmMain
         ' ProxyServer is written as "host:port".
         SubKey.SetValue("ProxyEnable", num)
         SubKey.SetValue("ProxyServer", "" & server & ":" & port & "")
+        SubKey.Close()
     End Sub
 
     Private Overloads Sub mozillaSet(prog As String, Optional proxy As String = Nothing, Optional ssl As Boolean = True)
@@ -205,7 +213,7 @@ Partial Public Class frmMain
         ElseIf ssl Then
             output = "function FindProxyForURL(url, host){ return 'PROXY " + proxy + "'; }"
         Else
-            output = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY '" + proxy + "'""; else return ""DIRECT""; }"
+            output = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY " + proxy + """; else return ""DIRECT""; }"
         End If
         Dim fileName As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Opera\Opera\profile"
         Try
@@ -362,6 +370,7 @@ Partial Public Class frmMain
         ' fields.
         SubKey.SetValue("ProxyEnable", 0)
         SubKey.SetValue("ProxyServer", "" & server & ":" & port & "")
+        SubKey.Close()
         ' With no server, Opera's file says DIRECT and prefs.js is left with no proxy lines.
         server = Nothing
         setOpera(server, False)

@@ -11,12 +11,12 @@ Public Class HideTests
     End Function
 
     <Fact>
-    Public Sub HideTakesTheListingsRowsInTurn()
+    Public Sub HideTakesTheListingsRowsInTurnAndStartsAgainAfterTheLast()
         Dim prefs As String = FirefoxPrefs(OtherPrefs & "user_pref(""network.proxy.http"", ""old"");" & vbCrLf)
         Using New Listing("tbl_iplisting_demo", {"192.0.2.1", "8080", "Norway"}, {"192.0.2.2", "3128", "Chile"})
             Ui.Show(Function() New frmMain(),
                     Sub(f)
-                        For Each row As String() In {({"192.0.2.1", "8080", "Norway"}), ({"192.0.2.2", "3128", "Chile"})}
+                        For Each row As String() In {({"192.0.2.1", "8080", "Norway"}), ({"192.0.2.2", "3128", "Chile"}), ({"192.0.2.1", "8080", "Norway"})}
                             Ui.Click(f, "btnHideMyIP")
                             Assert.Equal(1, Setting("ProxyEnable"))
                             Assert.Equal(row(0) & ":" & row(1), Setting("ProxyServer"))
@@ -33,7 +33,7 @@ Public Class HideTests
                         Assert.True(CType(Ui.Field(f, "lblHidedip"), Label).Visible)
                     End Sub)
         End Using
-        Assert.Equal({Confirm, Confirm}, Ui.Boxes.Take(2))
+        Assert.Equal({Confirm, Confirm, Confirm}, Ui.Boxes.Take(3))
     End Sub
 
     <Theory>
