@@ -91,6 +91,7 @@ Public Class Form1
         Dim my_reg As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Internet Settings", True)
         my_reg.SetValue("ProxyEnable", 1)
         my_reg.SetValue("ProxyServer", "" & Convert.ToString(server) & ":" & Convert.ToString(port) & "")
+        my_reg.Close()
         MessageBox.Show("IExplorer Browser ip has been changed successfully!")
     End Sub
 
@@ -102,6 +103,9 @@ Public Class Form1
         proc.StartInfo.FileName = prog
         If proxy Is Nothing Then
             proc.StartInfo.Arguments = "-silent -nosplash -chrome ""chrome://hideip/content/hideip.xul?clear"""
+        Else
+            ' A proxy "host:port" goes to the browser as its proxy server.
+            proc.StartInfo.Arguments = "--proxy-server=" + proxy
         End If
         proc.StartInfo.WindowStyle = ProcessWindowStyle.Normal
         Try
@@ -187,8 +191,12 @@ Public Class Form1
 
     'firefox code 
     Private Sub button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Me.setFirefoxJS(server)
-        MessageBox.Show("Firefox Browser ip has been changed successfully!")
+        ' False means Firefox runs, no profile has a prefs.js, or the file could not be written.
+        If Me.setFirefoxJS(server) Then
+            MessageBox.Show("Firefox Browser ip has been changed successfully!")
+        Else
+            MessageBox.Show("Firefox Browser ip could not be changed!")
+        End If
     End Sub
 
     ' Opera Code
@@ -203,7 +211,7 @@ Public Class Form1
         Else
             ' With ssl False, only http, ftp and gopher URLs go through the proxy and everything
             ' else goes direct. The lengths 5, 4 and 7 match "http:", "ftp:" and "gopher:".
-            prog_proxy = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY '" + proxy + "'""; else return ""DIRECT""; }"
+            prog_proxy = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY " + proxy + """; else return ""DIRECT""; }"
         End If
         Dim path As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Opera\Opera\profile"
         Try
@@ -216,14 +224,14 @@ Public Class Form1
         
     End Sub
     Private Sub button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        setOpera(comboBox1.SelectedItem.ToString, True)
+        setOpera(comboBox1.SelectedItem.ToString + ":" + port, True)
         MessageBox.Show("Opera Browser ip has been changed successfully!")
     End Sub
 
 
     'Chrome Code
     Private Sub button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        mozillaSet(server, port, True)
+        mozillaSet("chrome.exe", server + ":" + port, True)
         MessageBox.Show("Chrome Browser ip has been changed successfully!")
     End Sub
 
@@ -275,6 +283,7 @@ Public Class Form1
         ' is disabled.
         my_reg.SetValue("ProxyEnable", 0)
         my_reg.SetValue("ProxyServer", "" & Convert.ToString(server) & ":" & Convert.ToString(port) & "")
+        my_reg.Close()
         MessageBox.Show("IExplorer Browser ip has been changed successfully!")
     End Sub
 
@@ -312,13 +321,13 @@ Public Class Form1
     Private Sub button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         getRealIp()
         ' getRealIp runs first. If that request throws, the Opera file is not written.
-        setOpera(server, False)
+        setOpera(server + ":" + port, False)
     End Sub
 
 
     'Chrome mozilla
     Private Sub button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        mozillaSet(server, port, False)
+        mozillaSet("chrome.exe", server + ":" + port, False)
     End Sub
 
     Private Sub button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

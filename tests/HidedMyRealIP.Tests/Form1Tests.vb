@@ -38,7 +38,8 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub FirefoxProxyIsWrittenToPrefs()
+    Public Sub FirefoxProxyIsWrittenToPrefsAndAMissingProfileIsReported()
+        Tools(Sub(f) Ui.Click(f, "button2"))
         Dim prefs As String = FirefoxPrefs("user_pref(""network.proxy.type"", 0);" & vbCrLf)
         Tools(Sub(f) Ui.Click(f, "button2"))
         Dim written As String = File.ReadAllText(prefs)
@@ -46,7 +47,7 @@ Public Class Form1Tests
         Assert.Contains("user_pref(""network.proxy.http_port"", 8080);", written)
         Assert.Contains("user_pref(""network.proxy.type"", 1);", written)
         Assert.DoesNotContain("user_pref(""network.proxy.type"", 0);", written)
-        Assert.Equal({": Firefox Browser ip has been changed successfully!"}, Ui.Boxes)
+        Assert.Equal({": Firefox Browser ip could not be changed!", ": Firefox Browser ip has been changed successfully!"}, Ui.Boxes)
     End Sub
 
     <Fact>
@@ -55,19 +56,31 @@ Public Class Form1Tests
                   Combo(f, "comboBox1").SelectedIndex = 2
                   Ui.Click(f, "button3")
               End Sub)
-        Assert.Equal("function FindProxyForURL(url, host){ return 'PROXY 201.161.7.178'; }", File.ReadAllText(OperaFile))
+        Assert.Equal("function FindProxyForURL(url, host){ return 'PROXY 201.161.7.178:8080'; }", File.ReadAllText(OperaFile))
         Assert.Equal({": Opera Browser ip has been changed successfully!"}, Ui.Boxes)
     End Sub
 
     <Fact>
-    Public Sub ChromeButtonReportsEvenWhenNoBrowserStarts()
-        Tools(Sub(f) Ui.Click(f, "button4"))
+    Public Sub ChromeStartsWithTheSelectedProxy()
+        ' A chrome.exe on PATH that writes down the arguments it was started with.
+        Dim chrome As String = Path.Combine(Folder, "chrome.exe")
+        File.WriteAllText(chrome, "#!/bin/sh" & vbLf & "echo ""$*"" > started" & vbLf)
+        Process.Start("chmod", "+x " & chrome).WaitForExit()
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Folder & Path.PathSeparator & searchPath)
+        Try
+            Tools(Sub(f) Ui.Click(f, "button4"))
+            Ui.WaitFor(Function() File.Exists("started") AndAlso File.ReadAllText("started").EndsWith(vbLf))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Assert.Equal("--proxy-server=190.1.137.130:8080", File.ReadAllText("started").TrimEnd())
         Assert.Equal({": Chrome Browser ip has been changed successfully!"}, Ui.Boxes)
     End Sub
 
     <Fact>
-    Public Sub AddedProxiesAreListed()
-        Dim listed As Object() = Nothing
+    Public Sub AddedProxiesAreListedAndNoConnectionIsLeftOpen()
+        Dim listed As Object() = Nothing, leftOpen As Integer
         Using New Listing("tbl_iplisting")
             Tools(Sub(f)
                       For Each row As String() In {({"192.0.2.5", "8080", "Peru"}), ({"192.0.2.6", "80", "Cote d'Ivoire"})}
@@ -77,12 +90,16 @@ Public Class Form1Tests
                           Ui.Click(f, "button5")
                           Assert.Equal("", CType(Ui.Field(f, "textBox1"), TextBox).Text)
                       Next
+                      Dim before As Integer = Listing.Connections()
                       Ui.Click(f, "button8")
+                      leftOpen = Listing.Connections() - before
                       listed = Combo(f, "comboBox4").Items.Cast(Of Object).ToArray()
                   End Sub)
         End Using
         Assert.Equal({": Success", ": Success"}, Ui.Boxes)
         Assert.Equal({"192.0.2.5", "192.0.2.6"}, listed)
+        ' Each of button8's searches gives its connections back to the pool.
+        Assert.Equal(0, leftOpen)
     End Sub
 
     <Theory>

@@ -30,6 +30,16 @@ Public Class Listing
         End Using
     End Sub
 
+    ''' <summary>The connections that app_user holds open on the server.</summary>
+    Public Shared Function Connections() As Integer
+        Using con As New MySqlConnection(New Conn_string().con.ConnectionString)
+            con.Open()
+            Using command As New MySqlCommand("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER = 'app_user'", con)
+                Return CInt(command.ExecuteScalar())
+            End Using
+        End Using
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Execute("DELETE FROM " & table)
         Execute("INSERT INTO " & table & " SELECT * FROM " & table & "_kept")

@@ -44,6 +44,6 @@ Public Class RealIpTests
                                             direction = CType(f, Form1).direction
                                         End Sub)
         Assert.Equal("127.0.0.1", direction)
-        Assert.Contains("return ""PROXY '190.1.137.130'""", File.ReadAllText(OperaFile))
+        Assert.Contains("return ""PROXY 190.1.137.130:8080""; else", File.ReadAllText(OperaFile))
     End Sub
 End Class
