@@ -18,26 +18,22 @@ Public Class Listing
         Next
     End Sub
 
-    Private Shared Sub Execute(ByVal sql As String, ParamArray values As String())
+    ''' <summary>Runs sql with values as @v0, @v1 and so on, and returns its first value, if any.</summary>
+    Private Shared Function Execute(ByVal sql As String, ParamArray values As String()) As Object
         Using con As New MySqlConnection(New Conn_string().con.ConnectionString)
             con.Open()
             Using command As New MySqlCommand(sql, con)
                 For i As Integer = 0 To values.Length - 1
                     command.Parameters.AddWithValue("@v" & i, values(i))
                 Next
-                command.ExecuteNonQuery()
+                Return command.ExecuteScalar()
             End Using
         End Using
-    End Sub
+    End Function
 
     ''' <summary>The connections that app_user holds open on the server.</summary>
     Public Shared Function Connections() As Integer
-        Using con As New MySqlConnection(New Conn_string().con.ConnectionString)
-            con.Open()
-            Using command As New MySqlCommand("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER = 'app_user'", con)
-                Return CInt(command.ExecuteScalar())
-            End Using
-        End Using
+        Return CInt(Execute("SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER = 'app_user'"))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
