@@ -90,7 +90,7 @@ Public Class Form1
     Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim my_reg As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Internet Settings", True)
         my_reg.SetValue("ProxyEnable", 1)
-        my_reg.SetValue("ProxyServer", "" & Convert.ToString(server) & ":" & Convert.ToString(port) & "")
+        my_reg.SetValue("ProxyServer", server & ":" & port)
         my_reg.Close()
         MessageBox.Show("IExplorer Browser ip has been changed successfully!")
     End Sub
@@ -165,15 +165,15 @@ Public Class Form1
                     prefs += "user_pref(""network.proxy.no_proxies_on"", """");" + vbCrLf + _
                             "user_pref(""network.proxy.share_proxy_settings"", true);" + vbCrLf + _
                             "user_pref(""network.proxy.ftp"", """ + server + """);" + vbCrLf + _
-                            "user_pref(""network.proxy.ftp_port"", " + CStr(port) + ");" + vbCrLf + _
+                            "user_pref(""network.proxy.ftp_port"", " + port + ");" + vbCrLf + _
                             "user_pref(""network.proxy.gopher"",  """ + server + """);" + vbCrLf + _
-                            "user_pref(""network.proxy.gopher_port"", " + CStr(port) + ");" + vbCrLf + _
+                            "user_pref(""network.proxy.gopher_port"", " + port + ");" + vbCrLf + _
                             "user_pref(""network.proxy.http"",  """ + server + """);" + vbCrLf + _
-                            "user_pref(""network.proxy.http_port"", " + CStr(port) + ");" + vbCrLf + _
+                            "user_pref(""network.proxy.http_port"", " + port + ");" + vbCrLf + _
                             "user_pref(""network.proxy.socks"",  """ + server + """);" + vbCrLf + _
-                            "user_pref(""network.proxy.socks_port"", " + CStr(port) + ");" + vbCrLf + _
+                            "user_pref(""network.proxy.socks_port"", " + port + ");" + vbCrLf + _
                             "user_pref(""network.proxy.ssl"",  """ + server + """);" + vbCrLf + _
-                            "user_pref(""network.proxy.ssl_port"", " + CStr(port) + ");" + vbCrLf + _
+                            "user_pref(""network.proxy.ssl_port"", " + port + ");" + vbCrLf + _
                             "user_pref(""network.proxy.type"", 1);" + vbCrLf
 
                 End If
@@ -282,7 +282,7 @@ Public Class Form1
         ' ProxyEnable 0 turns the proxy off. ProxyServer is still written but is ignored while it
         ' is disabled.
         my_reg.SetValue("ProxyEnable", 0)
-        my_reg.SetValue("ProxyServer", "" & Convert.ToString(server) & ":" & Convert.ToString(port) & "")
+        my_reg.SetValue("ProxyServer", server & ":" & port)
         my_reg.Close()
         MessageBox.Show("IExplorer Browser ip has been changed successfully!")
     End Sub

@@ -133,7 +133,7 @@ Partial Public Class frmMain
         ' num goes straight into ProxyEnable: 1 turns the system proxy on and 0 turns it off.
         ' ProxyServer is written as "host:port".
         SubKey.SetValue("ProxyEnable", num)
-        SubKey.SetValue("ProxyServer", "" & server & ":" & port & "")
+        SubKey.SetValue("ProxyServer", server & ":" & port)
         SubKey.Close()
     End Sub
 
@@ -175,9 +175,9 @@ Partial Public Class frmMain
             For Each mozilla As String In mozillas
                 If (Not File.Exists(mozilla + "\prefs.js")) Then Continue For
                 Dim sr As New StreamReader(mozilla + "\prefs.js")
-                Dim output As [String] = ""
+                Dim output As String = ""
                 While sr.Peek() <> -1
-                    Dim st As [String] = sr.ReadLine()
+                    Dim st As String = sr.ReadLine()
                     ' Every existing network.proxy preference is dropped so the lines appended
                     ' below are not duplicated. When proxy is Nothing, the profile is left with no
                     ' proxy preferences at all.
@@ -369,7 +369,7 @@ Partial Public Class frmMain
         ' Only ProxyEnable is set to 0. ProxyServer is rewritten with the form's server and port
         ' fields.
         SubKey.SetValue("ProxyEnable", 0)
-        SubKey.SetValue("ProxyServer", "" & server & ":" & port & "")
+        SubKey.SetValue("ProxyServer", server & ":" & port)
         SubKey.Close()
         ' With no server, Opera's file says DIRECT and prefs.js is left with no proxy lines.
         server = Nothing
