@@ -290,7 +290,6 @@ Public Class Form1
     Private Sub button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Integer = 0
         While i <= comboBox1.Items.Count - 1
-            Dim k As Integer = comboBox1.Items.IndexOf(i)
             comboBox1.SelectedIndex = i
             command = "select * from tbl_iplisting where ipaddress!='" + MySqlHelper.EscapeString(comboBox1.SelectedItem.ToString) + "'"
             dsdata = obj.GenralSearch_Method(command)
