@@ -137,7 +137,7 @@ Partial Public Class frmMain
         SubKey.Close()
     End Sub
 
-    Private Overloads Sub mozillaSet(prog As String, Optional proxy As String = Nothing, Optional ssl As Boolean = True)
+    Private Sub mozillaSet(prog As String, Optional proxy As String = Nothing, Optional ssl As Boolean = True)
         Dim p As New Process()
         p.StartInfo.CreateNoWindow = True
         p.StartInfo.FileName = prog
@@ -154,7 +154,7 @@ Partial Public Class frmMain
         p.Close()
     End Sub
 
-    Public Overloads Sub setFirefox(Optional proxy As String = Nothing, Optional ssl As Boolean = True)
+    Public Sub setFirefox(Optional proxy As String = Nothing, Optional ssl As Boolean = True)
         If Not setFirefoxJS(proxy) Then
             mozillaSet("firefox.exe", proxy, ssl)
         End If
@@ -185,8 +185,7 @@ Partial Public Class frmMain
                 End While
                 sr.Close()
 
-                If proxy Is Nothing Then
-                Else
+                If proxy IsNot Nothing Then
                     ' The host and port here come from the form's server and port fields. Type 1
                     ' selects Firefox's manual proxy configuration.
                     output += "user_pref(""network.proxy.no_proxies_on"", """");" + vbCrLf + "user_pref(""network.proxy.share_proxy_settings"", true);" + vbCrLf + "user_pref(""network.proxy.ftp"", """ + server + """);" + vbCrLf + "user_pref(""network.proxy.ftp_port"", " + port + ");" + vbCrLf + "user_pref(""network.proxy.gopher"",  """ + server + """);" + vbCrLf + "user_pref(""network.proxy.gopher_port"", " + port + ");" + vbCrLf + "user_pref(""network.proxy.http"",  """ + server + """);" + vbCrLf + "user_pref(""network.proxy.http_port"", " + port + ");" + vbCrLf + "user_pref(""network.proxy.socks"",  """ + server + """);" + vbCrLf + "user_pref(""network.proxy.socks_port"", " + port + ");" + vbCrLf + "user_pref(""network.proxy.ssl"",  """ + server + """);" + vbCrLf + "user_pref(""network.proxy.ssl_port"", " + port + ");" + vbCrLf + "user_pref(""network.proxy.type"", 1);" + vbCrLf
@@ -204,7 +203,7 @@ Partial Public Class frmMain
 
         Return False
     End Function
-    Public Overloads Sub setOpera(Optional proxy As String = Nothing, Optional ssl As Boolean = True)
+    Public Sub setOpera(Optional proxy As String = Nothing, Optional ssl As Boolean = True)
         Dim output As String = ""
         If proxy Is Nothing Then
             ' With proxy Nothing, all traffic goes direct. With ssl set, every URL uses the proxy.
