@@ -47,7 +47,7 @@ Public Class Form1
     Public value As Integer
     Public [date] As String
     Public today As String
-    Public direction As String = ""
+    Public realIp As String = ""
     Public usernameFromText As String
     Public passwordFromText As String
 
@@ -306,14 +306,14 @@ Public Class Form1
         Dim req As System.Net.WebRequest = System.Net.WebRequest.Create("http://checkip.dyndns.org/")
         Using resp As System.Net.WebResponse = req.GetResponse()
             Using sr As New System.IO.StreamReader(resp.GetResponseStream())
-                direction = sr.ReadToEnd()
+                realIp = sr.ReadToEnd()
             End Using
         End Using
-        ' This uses the same parsing as button6. The result stays in the direction field instead
+        ' This uses the same parsing as button6. The result stays in the realIp field instead
         ' of being shown.
-        Dim startIndex As Integer = direction.IndexOf("Address: ") + 9
-        Dim endIndex As Integer = direction.LastIndexOf("</body>")
-        direction = direction.Substring(startIndex, endIndex - startIndex)
+        Dim startIndex As Integer = realIp.IndexOf("Address: ") + 9
+        Dim endIndex As Integer = realIp.LastIndexOf("</body>")
+        realIp = realIp.Substring(startIndex, endIndex - startIndex)
     End Sub
 
 

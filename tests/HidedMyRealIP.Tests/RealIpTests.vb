@@ -38,12 +38,12 @@ Public Class RealIpTests
 
     <Fact>
     Public Sub Form1KeepsTheRealAddressAndSetsOpera()
-        Dim direction As String = Nothing
+        Dim realIp As String = Nothing
         Ui.Show(Function() New Form1(), Sub(f)
                                             Ui.Click(f, "button9")
-                                            direction = CType(f, Form1).direction
+                                            realIp = CType(f, Form1).realIp
                                         End Sub)
-        Assert.Equal("127.0.0.1", direction)
+        Assert.Equal("127.0.0.1", realIp)
         Assert.Contains("return ""PROXY 190.1.137.130:8080""; else", File.ReadAllText(OperaFile))
     End Sub
 End Class
