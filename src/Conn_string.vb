@@ -26,12 +26,9 @@ Public Class Conn_string
     End Function
     Public Function GenralSearch_Method(ByVal comm As String) As DataSet
         dsdata = New DataSet
-        If con.State = ConnectionState.Closed Then
-            con.Open()
-        End If
+        ' A connection that an earlier call left open is closed before it is replaced. From here on
+        ' con is a new, closed connection built from cl; Fill opens and closes it itself.
         con.Close()
-        ' From here on con is a new, closed connection built from cl; Fill opens and closes it
-        ' itself.
         con = New MySqlConnection(cl)
         Dim comm1 As MySqlCommand = con.CreateCommand
         comm1.CommandText = comm
